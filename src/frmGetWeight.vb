@@ -160,7 +160,10 @@ Public Class frmGetWeight
             ' The weight is the 7 characters starting at index 3 of the frame; a complete frame
             ' shorter than 10 characters throws here, and ReadComData's Try swallows that and
             ' restarts the timer.
-            bParsed = Decimal.TryParse(strAccBufferData.Substring(3, 7), dWeightKg)
+            ' A weight field that is not a number keeps the last weight.
+            Dim dParsed As Decimal
+            bParsed = Decimal.TryParse(strAccBufferData.Substring(3, 7), dParsed)
+            If bParsed Then dWeightKg = dParsed
             Trace.WriteLine($"Weight: {dWeightKg.ToString}", "GetWeight")
         End If
 
