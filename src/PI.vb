@@ -10,14 +10,15 @@ Public Class PI
     ''' </summary>
     Public Function GetWeight(oTransaction As TELLERIO_DAL.Transaction2, ItemDesc As String, UnitPrice As Decimal,
                               oCDPlugin As IBSPI.iCustomerDisplay, ByRef dWeightKg As Decimal) As Boolean
-        Using frm As New frmGetWeight
-            frm.oPI = Me
-            frm.oTransaction = oTransaction
-            frm.ItemDesc = ItemDesc
-            frm.UnitPrice = UnitPrice
-            frm.oCDPlugin = oCDPlugin
-            Dim bDone As Boolean = (frm.ShowDialog() = Windows.Forms.DialogResult.OK)
-            dWeightKg = If(bDone, frm.dWeightKg, 0)
+        Using oForm As New frmGetWeight
+            oForm.oPI = Me
+            oForm.oTransaction = oTransaction
+            oForm.ItemDesc = ItemDesc
+            oForm.UnitPrice = UnitPrice
+            oForm.oCDPlugin = oCDPlugin
+            Dim bDone As Boolean = (oForm.ShowDialog() = Windows.Forms.DialogResult.OK)
+            dWeightKg = If(bDone, oForm.dWeightKg, 0)
+            Trace.WriteLine($"Done: {bDone}, weight: {dWeightKg}", "GetWeight")
             Return bDone
         End Using
     End Function
