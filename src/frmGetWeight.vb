@@ -97,7 +97,7 @@ Public Class frmGetWeight
     Private WithEvents _tmrReadWeight As Timer = New Timer(200)
     Private Sub ReadComData() Handles _tmrReadWeight.Elapsed
         ' Stopped on entry and restarted in Finally so ticks never overlap, even when reading
-        ' fails.
+        ' fails; not restarted once the dialog has closed the port.
         _tmrReadWeight.Stop()
         Try
             ' Elapsed runs on a thread-pool thread, so every control update goes through Invoke.
@@ -125,9 +125,9 @@ Public Class frmGetWeight
                                  pbRefresh.Value = pbRefresh.Maximum
                              End Sub)
         Catch ex As Exception
-
+            Trace.WriteLine($"Reading COM data failed: {ex.Message}", "GetWeight")
         Finally
-            _tmrReadWeight.Start()
+            If oSerial IsNot Nothing Then _tmrReadWeight.Start()
         End Try
 
     End Sub
@@ -158,7 +158,7 @@ Public Class frmGetWeight
             strAccBufferData.EndsWith(Chr(&H0)) Then
             Trace.WriteLine($"Raw buffer data: {strBufferData}", "GetWeight")
             ' The weight is the 7 characters starting at index 3 of the frame; a complete frame
-            ' shorter than 10 characters throws here, and ReadComData's Try swallows that and
+            ' shorter than 10 characters throws here, and ReadComData's Try traces that and
             ' restarts the timer.
             ' A weight field that is not a number keeps the last weight.
             Dim dParsed As Decimal
@@ -189,7 +189,8 @@ Public Class frmGetWeight
     End Sub
 
     Private Sub frmGetWeight_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        ' Releases the port so the next dialog can open it again.
+        ' Stops reading and releases the port so the next dialog can open it again.
+        _tmrReadWeight.Stop()
         CloseCom()
     End Sub
 #End Region

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Runtime.InteropServices
 Imports System.Text
 Imports IBSPI
@@ -142,7 +143,7 @@ Public Class WeighingTests
     End Sub
 
     <Fact>
-    Public Sub CancelHandsBackNoWeightAndReleasesThePort()
+    Public Sub CancelHandsBackNoWeightAndReleasesThePortAndReadTimer()
         Dim dWeightKg As Decimal
         Assert.False(Weigh("Apples", 4, Sub()
                                             Show("1.250")
@@ -150,11 +151,14 @@ Public Class WeighingTests
                                         End Sub, dWeightKg))
         Assert.Equal(0D, dWeightKg)
         Assert.False(PortIsOpen())
+        Dim oReadTimer As Timers.Timer = _Dialog.GetType().GetProperty("_tmrReadWeight", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(_Dialog)
         Assert.True(Weigh("Apples", 4, Sub()
                                            Show("2.500")
                                            Press(_Dialog.AcceptButton)
                                        End Sub, dWeightKg))
         Assert.Equal(2.5D, dWeightKg)
+        ' The cancelled dialog's read timer stays stopped, even once a read it left waiting ends.
+        Assert.False(oReadTimer.Enabled)
     End Sub
 
     <Fact>
